@@ -394,9 +394,9 @@ skipper:
     End Sub
 
     Public Function FolderFromFileName(ByVal FileFullPath As String) As [String]
-        ' The trailing backslash is kept, so "C:\a\b.txt" gives "C:\a\". A path with no backslash
-        ' gives an empty string.
-        Dim i As Integer = FileFullPath.LastIndexOf("\")
+        ' The trailing separator is kept, so "C:\a\b.txt" gives "C:\a\" on Windows and "/a/b.txt"
+        ' gives "/a/" elsewhere. A path with no separator gives an empty string.
+        Dim i As Integer = FileFullPath.LastIndexOf(IO.Path.DirectorySeparatorChar)
         i += 1
         Dim folder As String = FileFullPath.Substring(0, i)
         Return folder
