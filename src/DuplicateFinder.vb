@@ -349,7 +349,8 @@ skipper:
 
         ' Deletion runs on the UI thread. j counts only the selected rows, so the window pumps
         ' messages after about every hundred deletions.
-        For Each itm As Windows.Forms.ListViewItem In lb.Items
+        ' A copy of the rows is walked, as rows are removed on the way.
+        For Each itm As Windows.Forms.ListViewItem In lb.Items.Cast(Of Windows.Forms.ListViewItem).ToList()
             Dim filename As String = itm.SubItems(index).Text
             If itm.Selected = True Then
                 j += 1
