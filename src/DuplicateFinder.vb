@@ -140,7 +140,7 @@ skipper:
 
     Sub scan_completed()
         GroupBox1.Enabled = True
-        btnScan.Text = "Scan for duplicates"
+        btnScan.Text = get_string("Scan for duplicates")
         btnBrowse.Enabled = True
         ExportResultsToolStripMenuItem.Enabled = True
         CancelScanToolStripMenuItem.Text = get_string("Start Again")
