@@ -73,15 +73,17 @@ Public Class JobTests
             app.Run(Sub() app.Form.CancelScanToolStripMenuItem.PerformClick())
             app.Scan(root, Sub() app.Form.btnPictures.Checked = True)
             Assert.Equal({Path.Combine(root, "sub", "a.png") & "|" & Path.Combine(root, "b.png")}, app.Rows())
-        End Using
-        Dim large As String = AppRun.MakeTree("sub/a.txt=t", "b.txt=t")
-        For Each name As String In {"big1.bin", "big2.bin"}
-            Using stream As New FileStream(Path.Combine(large, name), FileMode.Create)
-                stream.SetLength(104857601)
-            End Using
-        Next
-        Using app As New AppRun
-            app.Scan(large, Sub() app.Form.boxLarge.Checked = True)
+            Dim large As String = AppRun.MakeTree("sub/a.txt=t", "b.txt=t")
+            For Each name As String In {"big1.bin", "big2.bin"}
+                Using stream As New FileStream(Path.Combine(large, name), FileMode.Create)
+                    stream.SetLength(104857601)
+                End Using
+            Next
+            app.Run(Sub() app.Form.CancelScanToolStripMenuItem.PerformClick())
+            app.Scan(large, Sub()
+                                app.Form.btnAllFiles.Checked = True
+                                app.Form.boxLarge.Checked = True
+                            End Sub)
             Assert.Equal({Path.Combine(large, "sub", "a.txt") & "|" & Path.Combine(large, "b.txt")}, app.Rows())
             Assert.Equal("2 Files Scanned", app.Run(Function() app.Form.lb.Columns(0).Text))
         End Using
