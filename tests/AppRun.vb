@@ -10,7 +10,7 @@ Imports System.Threading
 Public Class AppRun
     Implements IDisposable
 
-    Public Form As Global.DuplicateFinder.DuplicateFinder
+    Public ReadOnly Form As Global.DuplicateFinder.DuplicateFinder
     Private Shared ReadOnly start As New SemaphoreSlim(0)
     Private Shared ReadOnly idle As New SemaphoreSlim(0)
     Private Shared ReadOnly ended As New SemaphoreSlim(0)
@@ -112,7 +112,8 @@ Public Class AppRun
                 End Function)
         Dim text As String = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
         box.Invoke(New Action(Sub() box.Close()))
-        Run(Sub() Application.DoEvents())
+        ' Returns once the click's handler has ended.
+        Run(Sub() Return)
         Return text
     End Function
 

@@ -169,7 +169,8 @@ Public Class JobTests
     Public Sub Job10_OpenContainingFolderHandsTheFolderToExplorer_AndLogsAFailure()
         Dim root As String = AppRun.MakeTree("sub/a.txt=same", "b.txt=same")
         ' A recorder in the place of explorer.exe keeps the argument that it is given.
-        Dim bin As String = AppRun.MakeTree("explorer.exe=#!/bin/sh" & vbLf & "echo ""$1"" > """ & Path.Combine(root, "handed") & """" & vbLf)
+        Dim handed As String = Path.Combine(root, "handed")
+        Dim bin As String = AppRun.MakeTree("explorer.exe=#!/bin/sh" & vbLf & "echo ""$1"" > """ & handed & """" & vbLf)
         Dim recorder As String = Path.Combine(bin, "explorer.exe")
         Process.Start("chmod", "+x " & recorder).WaitForExit()
         Dim path_before As String = Environment.GetEnvironmentVariable("PATH")
@@ -181,9 +182,8 @@ Public Class JobTests
                             app.Form.lb.Items(0).Selected = True
                             app.Form.btnViewR.PerformClick()
                         End Sub)
-                AppRun.WaitFor(Function() File.Exists(Path.Combine(root, "handed")))
-                AppRun.WaitFor(Function() File.ReadAllText(Path.Combine(root, "handed")).Length > 0)
-                Assert.Equal(root & Path.DirectorySeparatorChar, File.ReadAllText(Path.Combine(root, "handed")).TrimEnd())
+                AppRun.WaitFor(Function() File.Exists(handed) AndAlso File.ReadAllText(handed).Length > 0)
+                Assert.Equal(root & Path.DirectorySeparatorChar, File.ReadAllText(handed).TrimEnd())
                 ' With no explorer.exe to start, the failure is logged.
                 Dim errors As String = Path.Combine(AppRun.ProgramFolder, "Logs", "errors.log")
                 Dim logged As Long = If(File.Exists(errors), New FileInfo(errors).Length, 0)
