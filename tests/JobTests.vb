@@ -224,12 +224,13 @@ Public Class JobTests
         Using app As New AppRun
             Dim marquee As Func(Of Boolean) = Function() app.Run(Function() app.Form.Controls.OfType(Of ProgressBar).Any(Function(p) p.Visible AndAlso p.Style = ProgressBarStyle.Marquee))
             Assert.False(marquee())
-            app.Run(Sub()
-                        app.Form.btnSwitchToPathSelection.PerformClick()
-                        app.Form.txtPath.Text = root
-                        app.Form.btnScan.PerformClick()
-                    End Sub)
-            Assert.True(marquee())
+            ' Read in the same call as the click, so that the scan's end is not handled first.
+            Assert.True(app.Run(Function()
+                                    app.Form.btnSwitchToPathSelection.PerformClick()
+                                    app.Form.txtPath.Text = root
+                                    app.Form.btnScan.PerformClick()
+                                    Return marquee()
+                                End Function))
             app.WaitForScan()
             Assert.False(marquee())
         End Using
