@@ -115,7 +115,7 @@ skipper:
                     If Not hash_list.Contains(md5 & "|" & f) Then hash_list.Add(md5 & "|" & f)
                 End If
 
-                ' GetMD5 returns lower-case hex, so a match needs specific_hash in that same form.
+                ' GetMD5 returns lower-case hex, the form that specific_hash is stored in.
                 If (btnSpecify.Checked OrElse boxChecksum.Checked) AndAlso md5 = specific_hash Then
                     lb.BeginInvoke(New AddValue(AddressOf AddItems), get_string("Duplicate of specified file:"), f)
                 End If
@@ -254,7 +254,7 @@ skipper:
             ' Only the length is checked here, not whether the characters are hex.
             If txtHash.Text.Length = 32 Then
                 'MD5 hashes are all exactly 32 characters long
-                specific_hash = txtHash.Text
+                specific_hash = txtHash.Text.ToLower
                 ' In this mode the left column holds a label instead of a path, so the left view
                 ' and delete buttons are turned off.
                 btnViewL.Enabled = False

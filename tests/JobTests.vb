@@ -58,7 +58,7 @@ Public Class JobTests
                     End Sub)
             Assert.StartsWith("Please enter a valid MD5 checksum.", app.ClickToMessage(app.Form.btnSwitchToPathSelection))
             Assert.True(app.ModeShown())
-            app.Run(Sub() app.Form.txtHash.Text = Md5Of("unique"))
+            app.Run(Sub() app.Form.txtHash.Text = Md5Of("unique").ToUpper())
             app.Scan(root)
             Assert.Equal({"Duplicate of specified file:|" & Path.Combine(root, "u.txt")}, app.Rows())
         End Using
