@@ -79,6 +79,10 @@ Public Class DuplicateFinder
 
             ' The extension filters compare the exact lower-case suffix of the path.
             For Each f As String In IO.Directory.GetFiles(rootFolder, fileExtension)
+                If AnalysisWorker.CancellationPending Then
+                    AnalysisWorker.Dispose()
+                    Exit Sub
+                End If
                 If btnMusic.Checked Then
                     If Not f.EndsWith(".wma") AndAlso Not f.EndsWith(".mp3") Then Continue For
                 End If

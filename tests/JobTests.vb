@@ -104,10 +104,11 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job7_CancelStopsTheScanAndStartAgainReturnsToTheModePanel()
-        ' The scan blocks on the pipe in the subfolder, which is scanned first, until the test writes to it.
+        ' The scan blocks on the first of two empty pipes in the subfolder, which is scanned first,
+        ' until the test opens both. After Cancel the other one is not read.
         Dim root As String = AppRun.MakeTree("a.txt=same", "b.txt=same", "sub/c.txt=other")
-        Dim pipe As String = Path.Combine(root, "sub", "pipe")
-        Process.Start("mkfifo", pipe).WaitForExit()
+        Dim pipes As String = Path.Combine(root, "sub", "pipe1") & " " & Path.Combine(root, "sub", "pipe2")
+        Process.Start("mkfifo", pipes).WaitForExit()
         Using app As New AppRun
             app.Run(Sub()
                         app.Form.btnSwitchToPathSelection.PerformClick()
@@ -115,11 +116,11 @@ Public Class JobTests
                         app.Form.btnScan.PerformClick()
                         app.Form.CancelScanToolStripMenuItem.PerformClick()
                     End Sub)
-            File.WriteAllText(pipe, "")
+            Process.Start("sh", "-c ""exec 3<>" & pipes.Replace(" ", " 4<>") & """").WaitForExit()
             app.WaitForScan()
             Assert.Empty(app.Rows())
             Assert.Equal("Start Again", app.Run(Function() app.Form.CancelScanToolStripMenuItem.Text))
-            File.Delete(pipe)
+            Process.Start("rm", pipes).WaitForExit()
             app.Scan(root)
             Assert.Single(app.Rows())
             app.Run(Sub() app.Form.CancelScanToolStripMenuItem.PerformClick())
