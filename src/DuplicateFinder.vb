@@ -62,8 +62,9 @@ Public Class DuplicateFinder
     Delegate Sub ProcessFinished()
 
     ''' <summary>
-    ''' Subfolders are scanned before the files of this folder. An exception stops the rest of this
-    ''' folder only, and the calling level carries on with its next subfolder.
+    ''' Subfolders are scanned before the files of this folder. A file that cannot be read is logged
+    ''' and skipped. Any other exception stops the rest of this folder only, and the calling level
+    ''' carries on with its next subfolder.
     ''' </summary>
     Sub ScanFiles(ByVal rootFolder As String, ByVal fileExtension As String)
 
@@ -98,7 +99,13 @@ Public Class DuplicateFinder
                     If file_info.Length > 104857600 Then Continue For
                 End If
 
-                Dim md5 As String = GetMD5(f)
+                Dim md5 As String = Nothing
+                Try
+                    md5 = GetMD5(f)
+                Catch ex As Exception
+                    write_error(ex)
+                    Continue For
+                End Try
 
                 If btnDuplicates.Checked Then
                     For Each s As String In hash_list

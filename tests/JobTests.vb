@@ -21,8 +21,13 @@ Public Class JobTests
     <Fact>
     Public Sub Job2_GlobalScanPairsEachLaterMatchWithTheFirstFileSeen()
         Dim root As String = AppRun.MakeTree("sub/b.txt=same", "a.txt=same", "c.txt=same", "u.txt=unique")
+        ' A link to nothing is listed as a file that cannot be read: it is logged and the rest is scanned.
+        Process.Start("ln", "-s " & Path.Combine(root, "gone") & " " & Path.Combine(root, "link.txt")).WaitForExit()
+        Dim errors As String = Path.Combine(AppRun.ProgramFolder, "Logs", "errors.log")
+        Dim logged As Long = If(File.Exists(errors), New FileInfo(errors).Length, 0)
         Using app As New AppRun
             app.Scan(root)
+            Assert.True(New FileInfo(errors).Length > logged)
             Dim first As String = Path.Combine(root, "sub", "b.txt")
             Assert.Equal({first & "|" & Path.Combine(root, "a.txt"), first & "|" & Path.Combine(root, "c.txt")}, app.Rows().OrderBy(Function(r) r))
             Assert.Equal("4 Files Scanned", app.Run(Function() app.Form.lb.Columns(0).Text))
