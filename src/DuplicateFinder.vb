@@ -367,10 +367,10 @@ skipper:
                 j += 1
                 Try
                     File.Delete(filename)
+                    itm.Remove()
                 Catch ex As Exception
                     write_error(ex)
                 End Try
-                itm.Remove()
             End If
             If j > 100 Then
                 Application.DoEvents()

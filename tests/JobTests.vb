@@ -149,12 +149,12 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job9_DeleteRightDeletesTheSelectedRowsFiles_AndLogsAFailure()
-        Dim root As String = AppRun.MakeTree("sub/a.txt=same", "b.txt=same", "c.txt=same", "d.txt=same", "e.txt=same")
+        Dim root As String = AppRun.MakeTree("sub/a.txt=same", "b.txt=same", "c.txt=same", "d.txt=same", "e.txt=same", "f.txt=same")
         Dim errors As String = Path.Combine(AppRun.ProgramFolder, "Logs", "errors.log")
         Using app As New AppRun
             app.Scan(root)
-            ' Three of the four rows are selected, two of them next to each other. A folder in the
-            ' place of d.txt cannot be deleted as a file.
+            ' Four of the five rows are selected, so two that can be deleted are next to each other.
+            ' A folder in the place of d.txt cannot be deleted as a file, and its row stays.
             File.Delete(Path.Combine(root, "d.txt"))
             Directory.CreateDirectory(Path.Combine(root, "d.txt"))
             Dim logged As Long = If(File.Exists(errors), New FileInfo(errors).Length, 0)
@@ -164,8 +164,8 @@ Public Class JobTests
                         Next
                         app.Form.btnDeleteR.PerformClick()
                     End Sub)
-            Assert.Equal({Path.Combine(root, "sub", "a.txt") & "|" & Path.Combine(root, "c.txt")}, app.Rows())
-            Assert.False(File.Exists(Path.Combine(root, "b.txt")) OrElse File.Exists(Path.Combine(root, "e.txt")))
+            Assert.Equal({"c.txt", "d.txt"}.Select(Function(n) Path.Combine(root, "sub", "a.txt") & "|" & Path.Combine(root, n)), app.Rows().OrderBy(Function(r) r))
+            Assert.False(File.Exists(Path.Combine(root, "b.txt")) OrElse File.Exists(Path.Combine(root, "e.txt")) OrElse File.Exists(Path.Combine(root, "f.txt")))
             Assert.True(File.Exists(Path.Combine(root, "sub", "a.txt")) AndAlso File.Exists(Path.Combine(root, "c.txt")))
             Assert.True(New FileInfo(errors).Length > logged)
         End Using
