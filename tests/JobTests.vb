@@ -153,8 +153,9 @@ Public Class JobTests
         Dim errors As String = Path.Combine(AppRun.ProgramFolder, "Logs", "errors.log")
         Using app As New AppRun
             app.Scan(root)
-            ' Four of the five rows are selected, so two that can be deleted are next to each other.
-            ' A folder in the place of d.txt cannot be deleted as a file, and its row stays.
+            ' Four of the five rows are selected, so in any order a row that is deleted is followed by
+            ' another selected one. A folder in the place of d.txt cannot be deleted as a file, and its
+            ' row stays.
             File.Delete(Path.Combine(root, "d.txt"))
             Directory.CreateDirectory(Path.Combine(root, "d.txt"))
             Dim logged As Long = If(File.Exists(errors), New FileInfo(errors).Length, 0)
