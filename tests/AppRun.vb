@@ -45,6 +45,12 @@ Public Class AppRun
 
     Public Shared ReadOnly ProgramFolder As String = Path.GetDirectoryName(GetType(Global.DuplicateFinder.DuplicateFinder).Assembly.Location)
 
+    ''' <summary>The length of the program's errors.log, 0 while there is none.</summary>
+    Public Shared Function ErrorLogLength() As Long
+        Dim errors As String = Path.Combine(ProgramFolder, "Logs", "errors.log")
+        Return If(File.Exists(errors), New FileInfo(errors).Length, 0)
+    End Function
+
     Public Shared Sub WaitFor(ByVal condition As Func(Of Boolean))
         Dim limit As DateTime = DateTime.Now.AddSeconds(30)
         Do

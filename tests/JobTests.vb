@@ -23,11 +23,10 @@ Public Class JobTests
         Dim root As String = AppRun.MakeTree("sub/b.txt=same", "a.txt=same", "c.txt=same", "u.txt=unique")
         ' A link to nothing is listed as a file that cannot be read: it is logged and the rest is scanned.
         Process.Start("ln", "-s " & Path.Combine(root, "gone") & " " & Path.Combine(root, "link.txt")).WaitForExit()
-        Dim errors As String = Path.Combine(AppRun.ProgramFolder, "Logs", "errors.log")
-        Dim logged As Long = If(File.Exists(errors), New FileInfo(errors).Length, 0)
+        Dim logged As Long = AppRun.ErrorLogLength()
         Using app As New AppRun
             app.Scan(root)
-            Assert.True(New FileInfo(errors).Length > logged)
+            Assert.True(AppRun.ErrorLogLength() > logged)
             Dim first As String = Path.Combine(root, "sub", "b.txt")
             Assert.Equal({first & "|" & Path.Combine(root, "a.txt"), first & "|" & Path.Combine(root, "c.txt")}, app.Rows().OrderBy(Function(r) r))
             Assert.Equal("4 Files Scanned", app.Run(Function() app.Form.lb.Columns(0).Text))
@@ -150,7 +149,6 @@ Public Class JobTests
     <Fact>
     Public Sub Job9_DeleteRightDeletesTheSelectedRowsFiles_AndLogsAFailure()
         Dim root As String = AppRun.MakeTree("sub/a.txt=same", "b.txt=same", "c.txt=same", "d.txt=same", "e.txt=same", "f.txt=same")
-        Dim errors As String = Path.Combine(AppRun.ProgramFolder, "Logs", "errors.log")
         Using app As New AppRun
             app.Scan(root)
             ' Four of the five rows are selected, so in any order a row that is deleted is followed by
@@ -158,7 +156,7 @@ Public Class JobTests
             ' row stays.
             File.Delete(Path.Combine(root, "d.txt"))
             Directory.CreateDirectory(Path.Combine(root, "d.txt"))
-            Dim logged As Long = If(File.Exists(errors), New FileInfo(errors).Length, 0)
+            Dim logged As Long = AppRun.ErrorLogLength()
             app.Run(Sub()
                         For Each itm As ListViewItem In app.Form.lb.Items
                             itm.Selected = Not itm.SubItems(1).Text.EndsWith("c.txt")
@@ -168,7 +166,7 @@ Public Class JobTests
             Assert.Equal({"c.txt", "d.txt"}.Select(Function(n) Path.Combine(root, "sub", "a.txt") & "|" & Path.Combine(root, n)), app.Rows().OrderBy(Function(r) r))
             Assert.False(File.Exists(Path.Combine(root, "b.txt")) OrElse File.Exists(Path.Combine(root, "e.txt")) OrElse File.Exists(Path.Combine(root, "f.txt")))
             Assert.True(File.Exists(Path.Combine(root, "sub", "a.txt")) AndAlso File.Exists(Path.Combine(root, "c.txt")))
-            Assert.True(New FileInfo(errors).Length > logged)
+            Assert.True(AppRun.ErrorLogLength() > logged)
         End Using
     End Sub
 
@@ -192,11 +190,10 @@ Public Class JobTests
                 AppRun.WaitFor(Function() File.Exists(handed) AndAlso File.ReadAllText(handed).Length > 0)
                 Assert.Equal(root & Path.DirectorySeparatorChar, File.ReadAllText(handed).TrimEnd())
                 ' With no explorer.exe to start, the failure is logged.
-                Dim errors As String = Path.Combine(AppRun.ProgramFolder, "Logs", "errors.log")
-                Dim logged As Long = If(File.Exists(errors), New FileInfo(errors).Length, 0)
+                Dim logged As Long = AppRun.ErrorLogLength()
                 Environment.SetEnvironmentVariable("PATH", AppRun.MakeTree())
                 app.Run(Sub() app.Form.btnViewR.PerformClick())
-                Assert.True(New FileInfo(errors).Length > logged)
+                Assert.True(AppRun.ErrorLogLength() > logged)
             End Using
         Finally
             Environment.SetEnvironmentVariable("PATH", path_before)
