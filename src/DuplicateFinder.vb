@@ -162,11 +162,9 @@ skipper:
     Sub AddItems(ByVal first As String, ByVal second As String)
 
         ' This keeps a row from pairing a file with itself.
-        If first.ToString = second.ToString Then Exit Sub
+        If first = second Then Exit Sub
 
-        Dim itm As System.Windows.Forms.ListViewItem
-        itm = New System.Windows.Forms.ListViewItem(New String() {first, second})
-        lb.Items.Add(itm)
+        lb.Items.Add(New System.Windows.Forms.ListViewItem(New String() {first, second}))
 
     End Sub
 
