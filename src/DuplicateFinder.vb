@@ -403,13 +403,12 @@ skipper:
         End Try
     End Sub
 
-    Public Function FolderFromFileName(ByVal FileFullPath As String) As [String]
+    Public Function FolderFromFileName(ByVal FileFullPath As String) As String
         ' The trailing separator is kept, so "C:\a\b.txt" gives "C:\a\" on Windows and "/a/b.txt"
         ' gives "/a/" elsewhere. A path with no separator gives an empty string.
         Dim i As Integer = FileFullPath.LastIndexOf(IO.Path.DirectorySeparatorChar)
         i += 1
-        Dim folder As String = FileFullPath.Substring(0, i)
-        Return folder
+        Return FileFullPath.Substring(0, i)
     End Function
 
 #End Region
